@@ -1,0 +1,41 @@
+''' <summary>
+''' Drives Form1 as a user would. Under Mono a message box is a form of its own, shown modally, so a
+''' timer on the UI thread answers each box that opens with the next button caption, in turn.
+''' </summary>
+Friend Module Ui
+
+    ''' <summary>
+    ''' Runs action, answering boxes until every answer is given, and returns what each box said.
+    ''' whenAnswered runs once on the UI thread after the last answer, while action's window is up.
+    ''' </summary>
+    Friend Function Answering(action As Action, answers As String(), Optional whenAnswered As Action = Nothing) As List(Of String)
+        Dim said As New List(Of String)
+        Dim pending As New Queue(Of String)(answers)
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick,
+                Sub()
+                    Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
+                    If box IsNot Nothing AndAlso pending.Count > 0 Then
+                        ' Mono keeps the message in this field and paints it; there is no control to read.
+                        said.Add(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
+                        Dim answer As String = pending.Dequeue()
+                        box.Controls.OfType(Of Button).First(Function(b) b.Text = answer).PerformClick()
+                    ElseIf box Is Nothing AndAlso pending.Count = 0 AndAlso whenAnswered IsNot Nothing Then
+                        Dim once As Action = whenAnswered
+                        whenAnswered = Nothing
+                        once()
+                    End If
+                End Sub
+            timer.Start()
+            action()
+            Dim deadline As Date = Date.Now.AddSeconds(10)
+            While (pending.Count > 0 OrElse Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType().Name = "MessageBoxForm")) AndAlso Date.Now < deadline
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            End While
+        End Using
+        Assert.Empty(pending)
+        Return said
+    End Function
+
+End Module
