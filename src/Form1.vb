@@ -102,9 +102,9 @@ Public Class Form1
 
         Dim DateTimeKnowAdded As DateTime = DateTimeKnow.Add(New TimeSpan(Hours, Mins, 0))
 
-        ' The radio handlers set the "System will ... at: " prefix. For example, 2:05 PM plus 1 h
-        ' 30 min shows "03:35 PM".
-        Dim LabelTextTime As String = Me.Task_Perform_Time_Label.Text & DateTimeKnowAdded.ToString("hh:mm tt")
+        ' The checked task gives the "System will ... at: " prefix that the radio handlers show, as
+        ' Cancel leaves "Task Aborted" in the label. For example, 2:05 PM plus 1 h 30 min shows "03:35 PM".
+        Dim LabelTextTime As String = "System will " & Me.TabPage1.Controls.OfType(Of RadioButton).First(Function(r) r.Checked).Text & " at: " & DateTimeKnowAdded.ToString("hh:mm tt")
 
         Me.Task_Perform_Time_Label.Text = LabelTextTime
 

@@ -22,6 +22,8 @@ Public Class StartTests
                          Next
                      End Sub)
         Assert.False(leftOpen)
+        ' Mono leaves that run's quit message queued on this thread: take it before another test shows a form.
+        Application.DoEvents()
     End Sub
 
 End Class

@@ -1,3 +1,6 @@
+' Every test drives the one UI of this process, so they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Drives Form1 as a user would. Under Mono a message box is a form of its own, shown modally, so a
 ''' timer on the UI thread answers each box that opens with the next button caption, in turn.
