@@ -39,11 +39,11 @@ Public Class PowerTaskTests
         Return IO.File.ReadAllLines(log)
     End Function
 
-    Private Function Schedule(task As RadioButton, minutes As Integer) As List(Of String)
+    Private Sub Schedule(task As RadioButton, minutes As Integer)
         task.PerformClick()
         form.Mins_NumericUpDown.Value = minutes
-        Return Ui.Answering(AddressOf form.Start_Power_Button.PerformClick, {})
-    End Function
+        Ui.Answering(AddressOf form.Start_Power_Button.PerformClick, {})
+    End Sub
 
     Private Function Pending() As Boolean()
         Return {form.Timer1.Enabled, Not form.Start_Power_Button.Enabled, Not form.Shutdown_Radio_Button.Enabled, Not form.Restart_Radio_Button.Enabled,

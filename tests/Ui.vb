@@ -18,12 +18,13 @@ Friend Module Ui
             AddHandler timer.Tick,
                 Sub()
                     Dim box As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
-                    If box IsNot Nothing AndAlso pending.Count > 0 Then
+                    If box IsNot Nothing Then
                         ' Mono keeps the message in this field and paints it; there is no control to read.
                         said.Add(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
-                        Dim answer As String = pending.Dequeue()
-                        box.Controls.OfType(Of Button).First(Function(b) b.Text = answer).PerformClick()
-                    ElseIf box Is Nothing AndAlso pending.Count = 0 AndAlso whenAnswered IsNot Nothing Then
+                        ' A box beyond the answers given takes its first button, and fails the count below.
+                        Dim answer As String = If(pending.Count > 0, pending.Dequeue(), Nothing)
+                        box.Controls.OfType(Of Button).First(Function(b) answer Is Nothing OrElse b.Text = answer).PerformClick()
+                    ElseIf pending.Count = 0 AndAlso whenAnswered IsNot Nothing Then
                         Dim once As Action = whenAnswered
                         whenAnswered = Nothing
                         once()
@@ -37,7 +38,7 @@ Friend Module Ui
                 Threading.Thread.Sleep(10)
             End While
         End Using
-        Assert.Empty(pending)
+        Assert.Equal(answers.Length, said.Count)
         Return said
     End Function
 
