@@ -27,15 +27,8 @@ Public Class PowerTaskTests
     ''' little longer so that a surplus line shows too, and returns them all.
     ''' </summary>
     Private Function Logged(count As Integer) As String()
-        Dim deadline As Date = Date.Now.AddSeconds(10)
-        While IO.File.ReadAllLines(log).Length < count AndAlso Date.Now < deadline
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-        For wait As Integer = 1 To 30
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Next
+        Ui.PumpUntil(Function() IO.File.ReadAllLines(log).Length >= count, 10)
+        Ui.PumpUntil(Function() False, 0.3)
         Return IO.File.ReadAllLines(log)
     End Function
 

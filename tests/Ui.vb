@@ -32,14 +32,21 @@ Friend Module Ui
                 End Sub
             timer.Start()
             action()
-            Dim deadline As Date = Date.Now.AddSeconds(10)
-            While (pending.Count > 0 OrElse Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType().Name = "MessageBoxForm")) AndAlso Date.Now < deadline
-                Application.DoEvents()
-                Threading.Thread.Sleep(10)
-            End While
+            PumpUntil(Function() pending.Count = 0 AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType().Name = "MessageBoxForm"), 10)
         End Using
         Assert.Equal(answers.Length, said.Count)
         Return said
     End Function
+
+    ''' <summary>
+    ''' Lets the UI thread handle its messages until done holds or the seconds have passed.
+    ''' </summary>
+    Friend Sub PumpUntil(done As Func(Of Boolean), seconds As Double)
+        Dim deadline As Date = Date.Now.AddSeconds(seconds)
+        While Not done() AndAlso Date.Now < deadline
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
 
 End Module
