@@ -13,7 +13,7 @@ Public Class Form1
             Dim wc As New System.Net.WebClient
             Dim webd As String = wc.DownloadString("https://updates.vendor.example/aslatestversion.txt")
 
-            If webd.Contains("1.0.4.0") Then
+            If New Version(webd.Trim) > My.Application.Info.Version Then
                 Me.Check_For_Updates_Label.Text = "New Update Available (click here to download)"
                 Me.Check_For_Updates_Label.ForeColor = Color.Green
             End If
@@ -136,11 +136,15 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The timer is stopped after the task is started so that it fires only once.
+    ''' The timer is stopped after the task is started so that it fires only once, and the controls
+    ''' are enabled again, as after a sleep or hibernate no task is pending.
     ''' </summary>
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         TimerPerformPowerTask()
         Me.Timer1.Stop()
+        For Each control As Control In Me.TabPage1.Controls
+            control.Enabled = True
+        Next
     End Sub
 
     ''' <summary>
@@ -179,8 +183,9 @@ Public Class Form1
 
         If Me.Sleep_Radio_Button.Checked = True Then
             Dim runCMD As New Process
-            ' Sleep uses powrprof.dll's SetSuspendState through rundll32, not shutdown.exe.
-            Dim startCMDInfo As New ProcessStartInfo("cmd", "/c rundll32.exe powrprof.dll, SetSuspendState Sleep")
+            ' Sleep calls SetSuspendState with hibernate off, not shutdown.exe. Through rundll32 it would
+            ' read rundll32's own arguments and hibernate wherever hibernation is on.
+            Dim startCMDInfo As New ProcessStartInfo("cmd", "/c powershell -NoProfile -Command ""Add-Type -AssemblyName System.Windows.Forms; [System.Windows.Forms.Application]::SetSuspendState('Suspend', $false, $false)""")
             startCMDInfo.UseShellExecute = False
             startCMDInfo.CreateNoWindow = True
             runCMD.StartInfo() = startCMDInfo
@@ -259,7 +264,7 @@ Public Class Form1
     End Sub
     Private Sub System_Tray_ContextMenu_Sleep_Click(sender As Object, e As EventArgs) Handles System_Tray_ContextMenu_Sleep.Click
         Dim runCMD As New Process
-        Dim startCMDInfo As New ProcessStartInfo("cmd", "/c rundll32.exe powrprof.dll, SetSuspendState Sleep")
+        Dim startCMDInfo As New ProcessStartInfo("cmd", "/c powershell -NoProfile -Command ""Add-Type -AssemblyName System.Windows.Forms; [System.Windows.Forms.Application]::SetSuspendState('Suspend', $false, $false)""")
         startCMDInfo.UseShellExecute = False
         startCMDInfo.CreateNoWindow = True
         runCMD.StartInfo() = startCMDInfo

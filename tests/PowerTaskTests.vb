@@ -8,7 +8,8 @@ Public Class PowerTaskTests
     Private Const Abort As String = "cmd /c shutdown /a"
     ' Each task's command, in the order Shutdown, Restart, Sign out, Sleep, Hibernate.
     Private Shared ReadOnly Commands As String() = {"cmd /c shutdown /s /f -t 00", "cmd /c shutdown /r /f -t 00", "cmd /c shutdown /l /f",
-        "cmd /c rundll32.exe powrprof.dll, SetSuspendState Sleep", "cmd /c shutdown /h /f -t 00"}
+        "cmd /c powershell -NoProfile -Command Add-Type -AssemblyName System.Windows.Forms; [System.Windows.Forms.Application]::SetSuspendState('Suspend', $false, $false)",
+        "cmd /c shutdown /h /f -t 00"}
     Private ReadOnly log As String = IO.Path.GetTempFileName()
     Private ReadOnly form As New Global.AceShutdown.Form1
 
