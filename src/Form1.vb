@@ -60,10 +60,10 @@ Public Class Form1
 
     Private Sub Start_Power_Button_Click(sender As Object, e As EventArgs) Handles Start_Power_Button.Click
 
-        Dim timenotspecified As Boolean
+        Dim timespecified As Boolean
         ' The digits are joined and converted to Boolean, which is False only when they read as
         ' zero. For example, "0" & "0" gives "00" (False), while "0" & "5" gives "05" (True).
-        timenotspecified = Me.Hours_NumericUpDown.Text & Me.Mins_NumericUpDown.Text
+        timespecified = Me.Hours_NumericUpDown.Text & Me.Mins_NumericUpDown.Text
 
         Dim TaskNotSpecified As String
         ' Each Boolean becomes "True" or "False", so the joined string equals
@@ -72,7 +72,7 @@ Public Class Form1
             & Me.Sleep_Radio_Button.Checked & Me.Hibernate_Radio_Button.Checked
 
         ' This guard also keeps the interval below from being zero, which Timer.Interval rejects.
-        If timenotspecified = False Then
+        If timespecified = False Then
             MsgBox("Enter when you would like to perform the power task")
             Exit Sub
         ElseIf TaskNotSpecified = "FalseFalseFalseFalseFalse" Then
@@ -84,9 +84,9 @@ Public Class Form1
         Dim Mins As Integer = Integer.Parse(Me.Mins_NumericUpDown.Text)
         ' The value is in milliseconds. For example, 1 h 30 min gives 90 * 60000 = 5,400,000. The
         ' spinner maxima of 12 and 60 cap it at 46,800,000, well inside Integer range.
-        Dim TotalSeconds As Integer = ((Hours * 60) + Mins) * 60000
+        Dim TotalMilliseconds As Integer = ((Hours * 60) + Mins) * 60000
 
-        Me.Timer1.Interval = TotalSeconds
+        Me.Timer1.Interval = TotalMilliseconds
         Me.Timer1.Start()
 
         Me.Start_Power_Button.Enabled = False
