@@ -98,15 +98,11 @@ Public Class Form1
         Me.Hours_NumericUpDown.Enabled = False
         Me.Mins_NumericUpDown.Enabled = False
 
-        Dim DateTimeKnow As DateTime = DateTime.Now
-
-        Dim DateTimeKnowAdded As DateTime = DateTimeKnow.Add(New TimeSpan(Hours, Mins, 0))
+        Dim DateTimeNowAdded As DateTime = DateTime.Now.Add(New TimeSpan(Hours, Mins, 0))
 
         ' The checked task gives the "System will ... at: " prefix that the radio handlers show, as
         ' Cancel leaves "Task Aborted" in the label. For example, 2:05 PM plus 1 h 30 min shows "03:35 PM".
-        Dim LabelTextTime As String = "System will " & Me.TabPage1.Controls.OfType(Of RadioButton).First(Function(r) r.Checked).Text & " at: " & DateTimeKnowAdded.ToString("hh:mm tt")
-
-        Me.Task_Perform_Time_Label.Text = LabelTextTime
+        Me.Task_Perform_Time_Label.Text = "System will " & Me.TabPage1.Controls.OfType(Of RadioButton).First(Function(r) r.Checked).Text & " at: " & DateTimeNowAdded.ToString("hh:mm tt")
 
         Me.Task_Perform_Time_Label.Visible = True
 
